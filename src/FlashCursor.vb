@@ -1,0 +1,63 @@
+Option Explicit On
+''' <summary>
+''' Blinks a thin bar as tall as the picture at (x, y), alternating black and white every 400 ms.
+''' </summary>
+Public Class FlashCursor
+    Dim mg As Graphics
+    Dim xx, yy, hh As Integer
+    Dim oldImg, CurImg As Bitmap
+    Dim Tmr As System.Timers.Timer
+    Dim f As Boolean = False
+
+    Dim sysTimer As New System.Timers.Timer()
+    Sub New(ByVal g As Graphics, ByVal oImg As Bitmap, ByVal x As Integer, ByVal y As Integer)
+        mg = g
+        xx = x
+        yy = y
+        hh = oImg.Height
+        oldImg = oImg
+        AddHandler sysTimer.Elapsed, New System.Timers.ElapsedEventHandler(AddressOf sysTimer_Tick)
+        '设定sysTimer每400毫秒触发一次
+        sysTimer.Interval = 400
+        sysTimer.AutoReset = True
+        sysTimer.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' Raised on a thread-pool thread, not the form's thread, because the timer has no
+    ''' synchronizing object.
+    ''' </summary>
+    Private Sub sysTimer_Tick(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs)
+        If f Then
+            DrawFc(Pens.Black) : f = False
+        Else
+            DrawFc(Pens.White) : f = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Drawing errors are swallowed, so a failed tick leaves the surface unchanged.
+    ''' </summary>
+    Sub DrawFc(ByVal apen)
+        Try
+            mg.DrawRectangle(apen, xx, yy, 1, hh - 1)
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Sub DrawFcNot()
+        Try
+            mg.DrawImage(oldImg, xx, yy)
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Stops the ticks, then paints the saved picture back over the bar to erase its last state.
+    ''' </summary>
+    Sub StopDo()
+        sysTimer.Enabled = False
+        sysTimer = Nothing
+        DrawFcNot()
+    End Sub
+End Class
