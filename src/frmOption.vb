@@ -106,7 +106,7 @@ Public Class frmOption
             finalColor = Color.FromName(colorName)
         End If
         frmToolbar.BackColor = finalColor
-        SaveSettings("backcolor", colorName)
+        SaveSettings("backColor", colorName)
     End Sub
 
     Private Sub CmbTrans_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbTrans.SelectedIndexChanged

@@ -30,7 +30,7 @@ Public Class frmReg
         If regn = txtreg.Text Then
             ' The code is stored under HKLM; if this write throws, REGNO is left unchanged and the
             ' dialog stays open.
-            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\RalviRel", "vellelor_RegNo", regn)
+            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\RalviRel", "vellelor_regno", regn)
             MessageBox.Show("注册成功！感谢您注册本软件.", "提示", MessageBoxButtons.OK, MessageBoxIcon.Information)
             REGNO = txtreg.Text
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
