@@ -1,0 +1,184 @@
+Imports Microsoft.Win32
+
+''' <summary>
+''' The toolbar's set-up, lists, menus and dialogs, as a user reaches them.
+''' </summary>
+Public Class ToolbarTests
+    Inherits ToolbarTest
+
+    <Fact>
+    Public Sub StartShowsTheExpiryNoticeAndEnds()
+        Dim exe As String = GetType(frmToolbar).Assembly.Location
+        Dim app As Process = Process.Start(New ProcessStartInfo("mono", """" & exe & """") With {.UseShellExecute = False, .RedirectStandardError = True})
+        Try
+            Dim notice As Process = Nothing
+            For i As Integer = 1 To 40
+                Threading.Thread.Sleep(500)
+                ' The notice is titled "velleLor 电教王"; Return presses its OK button.
+                notice = Process.Start(New ProcessStartInfo("xdotool", "search --name ""velleLor ."" key Return") With {.UseShellExecute = False})
+                notice.WaitForExit()
+                If notice.ExitCode = 0 Then Exit For
+            Next
+            Assert.Equal(0, notice.ExitCode)
+            Assert.True(app.WaitForExit(10000))
+        Finally
+            If Not app.HasExited Then app.Kill()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SetUpLoadsResourcesSurfacesListsAndSettings()
+        OnUi(Sub()
+                 Assert.Equal(20, Toolbar.ImageList1.Images.Count)
+                 For Each pb As PictureBox In {Toolbar.pb1, Toolbar.pb2, Toolbar.pb3, Toolbar.pb4, Toolbar.pb5, Toolbar.pb6, Toolbar.pb7, Toolbar.pb8, Toolbar.pb9}
+                     Assert.NotNull(pb.Image)
+                 Next
+                 Assert.NotNull(Toolbar.btnSaveScreen.Image)
+                 Assert.NotNull(Toolbar.NotifyIcon1.Icon)
+                 Assert.NotSame(Cursors.Arrow, Toolbar.MouseSurface.Cursor)
+                 Assert.True(Toolbar.MouseSurface.DrawingSurface.Visible)
+                 Assert.Equal(14, Toolbar.cmbColor.Items.Count)
+                 Assert.Equal(26, Toolbar.cmbLineW.Items.Count)
+                 Assert.Equal("Blue", Toolbar.cmbColor.SelectedItem)
+                 Assert.Equal(Color.Blue.ToArgb(), Toolbar.MouseSurface.PenColor.ToArgb())
+                 Assert.Equal("", ModuFunc.REGNO)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PenListsApplyToTheSurfaceAndAreReadBackByANewToolbar()
+        OnUi(Sub()
+                 Toolbar.cmbColor.SelectedItem = "Red"
+                 Toolbar.cmbLineW.SelectedItem = 10
+                 Toolbar.CmbTrans.SelectedItem = "4"
+                 Assert.Equal(Color.Red.ToArgb(), Toolbar.MouseSurface.PenColor.ToArgb())
+                 Assert.Equal(10, Toolbar.MouseSurface.PenWidth)
+                 Assert.Equal(100, Toolbar.MouseSurface.PenTrans)
+                 Assert.Equal("4", Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\ralvirel", "PenTrans", Nothing))
+                 Dispose()
+                 Toolbar = StartToolbar()
+                 Assert.Equal("Red", Toolbar.cmbColor.SelectedItem)
+                 Assert.Equal(10, Toolbar.cmbLineW.SelectedItem)
+                 Assert.Equal(10, Toolbar.MouseSurface.PenWidth)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PointerToolRightButtonAndTrayMenuShowAndHide()
+        OnUi(Sub()
+                 Dim mouse As frmMouseSurface = Toolbar.MouseSurface
+                 Raise(Toolbar.pb1, "OnClick", EventArgs.Empty)
+                 Assert.False(mouse.Visible)
+                 Assert.False(mouse.DrawingSurface.Visible)
+                 Toolbar.切换到桌面但保留画板图ToolStripMenuItem.PerformClick()
+                 Assert.False(mouse.Visible)
+                 Assert.True(mouse.DrawingSurface.Visible)
+                 Toolbar.切换到画板ToolStripMenuItem.PerformClick()
+                 Assert.True(mouse.Visible)
+                 Raise(mouse, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 50, 50, 0))
+                 Assert.False(Toolbar.Visible)
+                 Raise(mouse, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 50, 50, 0))
+                 Assert.True(Toolbar.Visible)
+                 Toolbar.切换到桌面ToolStripMenuItem.PerformClick()
+                 Assert.False(mouse.DrawingSurface.Visible)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OptionsSaveBackgroundAndOpacityForTheDialogAndTheToolbar()
+        OnUi(Sub()
+                 WhenDialogShows(Sub(dialog)
+                                     Dim options As frmOption = DirectCast(dialog, frmOption)
+                                     options.cmbColor.SelectedItem = "Pink"
+                                     options.CmbTrans.SelectedItem = "7"
+                                     options.OK_Button.PerformClick()
+                                 End Sub)
+                 Toolbar.选项OToolStripMenuItem.PerformClick()
+                 Assert.Equal(Color.Pink.ToArgb(), Toolbar.BackColor.ToArgb())
+                 Dim reread As New frmOption
+                 reread.Show()
+                 Assert.Equal("Pink", reread.cmbColor.SelectedItem)
+                 Assert.Equal("7", reread.CmbTrans.Text)
+                 reread.Dispose()
+                 Toolbar.BackColor = SystemColors.Control
+                 Toolbar.Opacity = 1
+                 CallPrivate(Toolbar, "FetchSettings")
+                 Assert.Equal(Color.Pink.ToArgb(), Toolbar.BackColor.ToArgb())
+                 Assert.Equal(0.7, Toolbar.Opacity, 2)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RegistrationShowsTheMachineCodeAndRefusesAWrongCode()
+        OnUi(Sub()
+                 Dim machineCode As String = Nothing, status As String = Nothing, refusal As String = Nothing
+                 WhenDialogShows(Sub(dialog)
+                                     Dim reg As frmReg = DirectCast(dialog, frmReg)
+                                     machineCode = reg.txtcpu.Text
+                                     status = reg.Label5.Text
+                                     reg.txtreg.Text = "0123456789abcdef"
+                                     WhenDialogShows(Sub(box)
+                                                         refusal = MessageText(box)
+                                                         box.Close()
+                                                     End Sub)
+                                     reg.OK_Button.PerformClick()
+                                     reg.Cancel_Button.PerformClick()
+                                 End Sub)
+                 Toolbar.注册RToolStripMenuItem.PerformClick()
+                 Assert.Matches("^[0-9A-F]{16}$", machineCode)
+                 Assert.Equal("软件未注册", status)
+                 Assert.Equal("注册码不正确！", refusal)
+                 Assert.Null(Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\ralvirel", "vellelor_regno", Nothing))
+                 Assert.Equal("", ModuFunc.REGNO)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MD55GivesTheDigestInHexAndItsShortForm()
+        Assert.Equal("900150983cd24fb0d6963f7d28e17f72", MD55.Encrypt("abc", 32))
+        Assert.Equal("3cd24fb0d6963f7d", MD55.Encrypt("abc", 16))
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsNameAndVersionAndItsButtonCloses()
+        OnUi(Sub()
+                 Dim title As String = Nothing, product As String = Nothing, closedByButton As Boolean
+                 WhenDialogShows(Sub(dialog)
+                                     title = dialog.Text
+                                     product = DirectCast(dialog, FrmAbout).LabelProduct.Text
+                                     DirectCast(dialog, FrmAbout).OK_Button.PerformClick()
+                                     closedByButton = dialog.DialogResult = DialogResult.OK
+                                     If Not closedByButton Then dialog.Close()
+                                 End Sub)
+                 Toolbar.关于AToolStripMenuItem.PerformClick()
+                 Assert.Contains("velleLor", title)
+                 Assert.Equal("velleLor " & GetType(frmToolbar).Assembly.GetName().Version.ToString(), product)
+                 Assert.True(closedByButton)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub HelpOpensTheVendorPageInTheBrowser()
+        Dim log As String = Path.GetTempFileName()
+        Environment.SetEnvironmentVariable("STUBS_LOG", log)
+        OnUi(Sub() Toolbar.帮助HToolStripMenuItem.PerformClick())
+        For i As Integer = 1 To 50
+            If File.ReadAllText(log) <> "" Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.Equal("IEXPLORE.EXE opens: http://www.vendor.example/dxs/", File.ReadAllText(log).Trim())
+    End Sub
+
+    <Fact>
+    Public Sub AnAnimatedGifOpensInFrmGif()
+        OnUi(Sub()
+                 Dim quoted As String = """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "two-frames.gif") & """"
+                 Dim shown As FrmGif = velleLor.My.MyProject.Forms.FrmGif
+                 shown.FrmEnter(quoted)
+                 Assert.True(shown.Visible)
+                 Assert.Equal(quoted, shown.Text)
+                 Assert.True(ImageAnimator.CanAnimate(shown.PictureBox1.Image))
+                 shown.Dispose()
+             End Sub)
+    End Sub
+End Class
