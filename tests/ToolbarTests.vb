@@ -170,15 +170,20 @@ Public Class ToolbarTests
     End Sub
 
     <Fact>
-    Public Sub AnAnimatedGifOpensInFrmGif()
+    Public Sub FrmEnterTitlesAndShowsTheGifAndSwfWindows()
         OnUi(Sub()
                  Dim quoted As String = """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "two-frames.gif") & """"
-                 Dim shown As FrmGif = velleLor.My.MyProject.Forms.FrmGif
-                 shown.FrmEnter(quoted)
-                 Assert.True(shown.Visible)
-                 Assert.Equal(quoted, shown.Text)
-                 Assert.True(ImageAnimator.CanAnimate(shown.PictureBox1.Image))
-                 shown.Dispose()
+                 Dim gif As FrmGif = velleLor.My.MyProject.Forms.FrmGif
+                 gif.FrmEnter(quoted)
+                 Assert.True(gif.Visible)
+                 Assert.Equal(quoted, gif.Text)
+                 Assert.True(ImageAnimator.CanAnimate(gif.PictureBox1.Image))
+                 gif.Dispose()
+                 Dim swf As New FrmSwf
+                 swf.FrmEnter("movie.swf")
+                 Assert.True(swf.Visible)
+                 Assert.Equal("movie.swf", swf.Text)
+                 swf.Dispose()
              End Sub)
     End Sub
 End Class
