@@ -64,7 +64,7 @@ Public Class ToolbarTests
     End Sub
 
     <Fact>
-    Public Sub PointerToolRightButtonAndTrayMenuShowAndHide()
+    Public Sub PointerToolRightButtonTrayAndDraggingShowHideAndMove()
         OnUi(Sub()
                  Dim mouse As frmMouseSurface = Toolbar.MouseSurface
                  Raise(Toolbar.pb1, "OnClick", EventArgs.Empty)
@@ -81,6 +81,18 @@ Public Class ToolbarTests
                  Assert.True(Toolbar.Visible)
                  Toolbar.切换到桌面ToolStripMenuItem.PerformClick()
                  Assert.False(mouse.DrawingSurface.Visible)
+
+                 Dim trayClick As New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)
+                 CallPrivate(Toolbar, "NotifyIcon1_MouseClick", Toolbar.NotifyIcon1, trayClick)
+                 Assert.False(Toolbar.Visible)
+                 CallPrivate(Toolbar, "NotifyIcon1_MouseClick", Toolbar.NotifyIcon1, trayClick)
+                 Assert.True(Toolbar.Visible)
+
+                 Dim start As Point = Toolbar.Location
+                 Raise(Toolbar, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+                 Raise(Toolbar, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 15, 12, 0))
+                 Raise(Toolbar, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 15, 12, 0))
+                 Assert.Equal(New Point(start.X + 5, start.Y + 2), Toolbar.Location)
              End Sub)
     End Sub
 
@@ -130,6 +142,17 @@ Public Class ToolbarTests
                  Assert.Equal("注册码不正确！", refusal)
                  Assert.Null(Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\ralvirel", "vellelor_regno", Nothing))
                  Assert.Equal("", ModuFunc.REGNO)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PenWidthMustBePositiveAndTransparency250IsOpaque()
+        OnUi(Sub()
+                 Assert.Throws(Of ArgumentException)(Sub() Toolbar.MouseSurface.PenWidth = 0)
+                 Dim line As New DrawLine
+                 Assert.Throws(Of ArgumentException)(Sub() line.PenWidth = -1)
+                 line.PenTrans = 250
+                 Assert.Equal(255, line.PenTrans)
              End Sub)
     End Sub
 
