@@ -19,11 +19,12 @@ Public Class frmToolbar
 
     Private Sub frmToolbar_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' Past the expiry date the notice is shown and End stops the process at once, before the
-        ' drawing surface is created.
+        ' Past the expiry date the notice is shown and the main form is closed, which ends the
+        ' program before the drawing surface is created.
         If Today > CDate("2006-12-30") Then
             MessageBox.Show("感谢试用,此版本已经过期,请到 www.vendor.example 下载新版本", "velleLor 电教王", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            End
+            Me.Close()
+            Exit Sub
         End If
 
         ' The surface must exist before FetchSettings runs. Setting cmbColor.SelectedItem there

@@ -20,7 +20,10 @@ Public Class ToolbarTests
                 If notice.ExitCode = 0 Then Exit For
             Next
             Assert.Equal(0, notice.ExitCode)
+            Dim errors = app.StandardError.ReadToEndAsync()
             Assert.True(app.WaitForExit(10000))
+            Assert.DoesNotContain("Unhandled", errors.Result)
+            Assert.Equal(0, app.ExitCode)
         Finally
             If Not app.HasExited Then app.Kill()
         End Try
