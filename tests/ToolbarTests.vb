@@ -10,6 +10,7 @@ Public Class ToolbarTests
     Public Sub StartShowsTheExpiryNoticeAndEnds()
         Dim exe As String = GetType(frmToolbar).Assembly.Location
         Dim app As Process = Process.Start(New ProcessStartInfo("mono", """" & exe & """") With {.UseShellExecute = False, .RedirectStandardError = True})
+        Dim errors = app.StandardError.ReadToEndAsync()
         Try
             Dim notice As Process = Nothing
             For i As Integer = 1 To 40
@@ -20,7 +21,6 @@ Public Class ToolbarTests
                 If notice.ExitCode = 0 Then Exit For
             Next
             Assert.Equal(0, notice.ExitCode)
-            Dim errors = app.StandardError.ReadToEndAsync()
             Assert.True(app.WaitForExit(10000))
             Assert.DoesNotContain("Unhandled", errors.Result)
             Assert.Equal(0, app.ExitCode)
