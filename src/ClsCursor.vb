@@ -4,14 +4,14 @@
 ''' </summary>
 Public Class ClsCursor
     Private hnd As IntPtr
-    Declare Function CreateCaret Lib "user32" (ByVal hwnd As Long, ByVal hBitmap As _
-      Long, ByVal nWidth As Long, ByVal nHeight As Long) As Long
-    Declare Function DestroyCaret Lib "user32" () As Long
-    Declare Function SetCaretPos Lib "user32" (ByVal x As Long, ByVal y As Long) As Long
+    Declare Function CreateCaret Lib "user32" (ByVal hwnd As IntPtr, ByVal hBitmap As _
+      IntPtr, ByVal nWidth As Integer, ByVal nHeight As Integer) As Integer
+    Declare Function DestroyCaret Lib "user32" () As Integer
+    Declare Function SetCaretPos Lib "user32" (ByVal x As Integer, ByVal y As Integer) As Integer
     '隐藏插入符号
-    Declare Function HideCaret Lib "user32" (ByVal hwnd As Long) As Long
+    Declare Function HideCaret Lib "user32" (ByVal hwnd As IntPtr) As Integer
     '显示插入符号
-    Declare Function ShowCaret Lib "user32" (ByVal hwnd As Long) As Long
+    Declare Function ShowCaret Lib "user32" (ByVal hwnd As IntPtr) As Integer
     Sub New(ByVal hwnd As Int32)
         ' A bitmap of 0 makes a solid caret.
         CreateCaret(hwnd, 0, 1, 20) '1为光标的宽度,20为光标的高度

@@ -17,6 +17,7 @@ Public Class DrawEllipse
             grfDrawingSurface.DrawEllipse(pen, Rectangle)
             pen.Dispose()
         End If
+        oBrush.Dispose()
     End Sub
 
 End Class 'DrawEllipse

@@ -21,6 +21,7 @@ Public Class DrawLine
         ' The Point overload draws the same segment as the coordinate form in DrawLineTrue.
         grfDrawingSurface.DrawLine(pen, StartPoint, EndPoint)
         pen.Dispose()
+        oBrush.Dispose()
     End Sub
 
 #Region "属性"

@@ -17,6 +17,7 @@ Public Class DrawLineTrue
 
         grfDrawingSurface.DrawLine(pen, StartPoint.X, StartPoint.Y, EndPoint.X, EndPoint.Y)
         pen.Dispose()
+        oBrush.Dispose()
     End Sub
 
 End Class 'DrawLineTrue

@@ -16,6 +16,7 @@ Public Class DrawRectangle
             grfDrawingSurface.DrawRectangle(pen, Rectangle)
             pen.Dispose()
         End If
+        oBrush.Dispose()
     End Sub
 
 End Class 'DrawRectangle

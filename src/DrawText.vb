@@ -14,6 +14,7 @@ Public Class DrawText
         ' StartPoint is the top-left corner of the text's layout, not its baseline.
         grfDrawingSurface.DrawString(TextStr, TxtFont, oBrush, StartPoint.X, StartPoint.Y)
         pen.Dispose()
+        oBrush.Dispose()
     End Sub
 
 End Class 'DrawText

@@ -25,14 +25,18 @@ Public Class FlashCursor
 
     ''' <summary>
     ''' Raised on a thread-pool thread, not the form's thread, because the timer has no
-    ''' synchronizing object.
+    ''' synchronizing object. The lock keeps it from drawing while StopDo restores the picture,
+    ''' and a tick that comes after StopDo draws nothing.
     ''' </summary>
     Private Sub sysTimer_Tick(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs)
-        If f Then
-            DrawFc(Pens.Black) : f = False
-        Else
-            DrawFc(Pens.White) : f = True
-        End If
+        SyncLock mg
+            If sysTimer Is Nothing Then Exit Sub
+            If f Then
+                DrawFc(Pens.Black) : f = False
+            Else
+                DrawFc(Pens.White) : f = True
+            End If
+        End SyncLock
     End Sub
 
     ''' <summary>
@@ -56,8 +60,10 @@ Public Class FlashCursor
     ''' Stops the ticks, then paints the saved picture back over the bar to erase its last state.
     ''' </summary>
     Sub StopDo()
-        sysTimer.Enabled = False
-        sysTimer = Nothing
-        DrawFcNot()
+        SyncLock mg
+            sysTimer.Enabled = False
+            sysTimer = Nothing
+            DrawFcNot()
+        End SyncLock
     End Sub
 End Class

@@ -47,12 +47,12 @@ Module ModuFunc
     End Sub
 
     Public Sub SaveSettings(ByVal skey As String, ByVal sValue As String)
-        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\RalviRel", skey, sValue)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\SOFTWARE\RalviRel", skey, sValue)
     End Sub
     Public Function GetSettingsA(ByVal skey As String, ByVal DefVal As String) As String
 
 		' A missing value yields DefVal, but a missing key yields Nothing.
-		Dim obj As Object = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\ralvirel", skey, DefVal)
+		Dim obj As Object = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\SOFTWARE\ralvirel", skey, DefVal)
 		GetSettingsA = obj
 	End Function
 

@@ -185,6 +185,7 @@ Public Class frmMouseSurface
                 Case DrawingMode.Rubber
                     ' The surface is snapshotted when erasing starts, and every timer tick copies
                     ' from this snapshot.
+                    If imgBack IsNot Nothing Then imgBack.Dispose()
                     imgBack = New Bitmap(Width, Height)
                     DrawingSurface.DrawToBitmap(imgBack, New Rectangle(0, 0, Width, Height))
                     ' While the button is held, the 10 ms timer drives the drawing.
@@ -301,9 +302,16 @@ Public Class frmMouseSurface
                     Units = GraphicsUnit.Pixel
                     Dim dc As Graphics = Graphics.FromImage(imgBack)
                     Dim HDC1 As IntPtr = dc.GetHdc
-                    ' 0x660046 is the GDI SRCINVERT raster operation. It XORs a 100×100 block of
-                    ' the mouse-down snapshot onto the surface at the cursor.
-                    BitBlt(DrawingSurface.CreateGraphics.GetHdc, ix, iy, iw, ih, HDC1, ix, iy, &H660046)
+                    Dim sdc As Graphics = DrawingSurface.CreateGraphics
+                    Dim HDC2 As IntPtr = sdc.GetHdc
+                    ' 0x220326 is the GDI DSna raster operation: the surface AND NOT the mouse-down
+                    ' snapshot, for a 100×100 block at the cursor. Where the surface still matches the
+                    ' snapshot it turns black, and later ticks over the same spot leave it black.
+                    BitBlt(HDC2, ix, iy, iw, ih, HDC1, ix, iy, &H220326)
+                    sdc.ReleaseHdc(HDC2)
+                    sdc.Dispose()
+                    dc.ReleaseHdc(HDC1)
+                    dc.Dispose()
                 End With
 
             Case DrawingMode.FreeHand
@@ -419,6 +427,8 @@ Public Class frmMouseSurface
             Dim g As Graphics
             g = Graphics.FromImage(imgBan)
             g.DrawImage(imgEx, New Rectangle(0, 0, 2, LHeight), New Rectangle(txtA.Left, txtA.Top, 2, LHeight), GraphicsUnit.Pixel)
+            g.Dispose()
+            imgEx.Dispose()
             imgEx = Nothing
             ' The previous flashing cursor is stopped before it is replaced, so only one runs at a
             ' time.
@@ -451,7 +461,6 @@ Public Class frmMouseSurface
         Dim x As Integer = 0
         Select Case CurrentDrawingMode
             Case DrawingMode.Text
-                gdc = DrawingSurface.CreateGraphics
                 tmrFreehandTimer.Enabled = False
                 '将文本添加到图面
                 gdc = DrawingSurface.CreateGraphics
@@ -465,6 +474,7 @@ Public Class frmMouseSurface
                     ' MeasureString returns a Single, and it is rounded to Integer on assignment.
                     x = gdc.MeasureString(txtA.Text.Substring(0, txtA.Text.Length - 1), TxtFont, New PointF(0, 0), StringFormat.GenericDefault).Width + txtA.Left
                 End If
+                gdc.Dispose()
                 Dim t As New DrawText
                 t.PenColor = PenColor
                 t.PenTrans = PenTrans

@@ -94,6 +94,7 @@ Public Class frmOption
         ' The one-pixel inset leaves the selection highlight visible around the swatch.
         rc.Inflate(-1, -1)
         g.FillRectangle(b, rc)
+        b.Dispose()
     End Sub
 
     Private Sub cmbColor_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbColor.SelectedIndexChanged

@@ -144,11 +144,6 @@ Public Class frmToolbar
                 msg = .FileName
                 sfd = Nothing
                 fi = New IO.FileInfo(msg)
-                ' An existing file is deleted before the capture, so it is already gone if the
-                ' capture or save fails.
-                If fi.Exists Then
-                    Kill(msg)
-                End If
                 dobj = Nothing
                 bm = Nothing
 
@@ -183,7 +178,11 @@ Public Class frmToolbar
                 Try
                     ' A failed capture leaves bm as Nothing; the message was already shown above.
                     If bm Is Nothing Then Exit Sub
-                    bm.Save(msg)
+                    ' An existing file is deleted only once there is a capture to put in its place.
+                    If fi.Exists Then
+                        Kill(msg)
+                    End If
+                    bm.Save(msg, System.Drawing.Imaging.ImageFormat.Bmp)
                 Catch ex As Exception
                     MsgBox("Unable to save screen image. " & _
                         "Detailed error message follows:" & ControlChars.CrLf & ControlChars.CrLf & ex.ToString())
@@ -249,13 +248,14 @@ Public Class frmToolbar
         ' background transparency
         '
         sngPerc = Val(ModuFunc.GetSettingsA("BackTrans", "10"))
-        ' The same chain runs here: if the background value matches an item, that item is selected
-        ' and becomes PenTrans (times 25) and the saved "PenTrans" setting.
-        Me.CmbTrans.Text = CStr(CInt(sngPerc))
+        ' The background level belongs to the options dialog's list, not to the pen list above.
+        ' A value that matches one of its items is selected there, which sets the opacity and
+        ' saves "BackTrans" again.
+        frmOption.CmbTrans.Text = CStr(CInt(sngPerc))
 
-        If iPerc < 4 Then sngPerc = 10
-        ' Opacity is measured in tenths: 7 gives 0.7 and 10 gives 1.0. When the pen transparency
-        ' read above is below 4, the toolbar is kept fully opaque whatever value is stored.
+        If sngPerc < 4 Then sngPerc = 10
+        ' Opacity is measured in tenths: 7 gives 0.7 and 10 gives 1.0. A stored level below 4 keeps
+        ' the toolbar fully opaque, as in the options dialog.
         Opacity = sngPerc / 10
     End Sub
     Private Sub btnMinimize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -311,6 +311,7 @@ Public Class frmToolbar
         ' selection.
         rec.Inflate(-1, -1)
         gr.FillRectangle(cb, rec)
+        cb.Dispose()
 
     End Sub
 
@@ -513,6 +514,7 @@ Public Class frmToolbar
         ' Borders drawn through CreateGraphics are not kept and vanish on the next repaint: blue
         ' on press, white on release.
         dc.DrawRectangle(Pens.White, 0, 0, pb.Width - 1, pb.Height - 1)
+        dc.Dispose()
 
     End Sub
 
@@ -521,6 +523,7 @@ Public Class frmToolbar
         Dim pb As PictureBox = CType(sender, PictureBox)
         dc = pb.CreateGraphics
         dc.DrawRectangle(Pens.Blue, 0, 0, pb.Width - 1, pb.Height - 1)
+        dc.Dispose()
 
     End Sub
 
@@ -539,7 +542,8 @@ Public Class frmToolbar
 
         SaveFileDialog1.Filter = "*.jpg|*.jpg|*.bmp|*.bmp|*.gif|*.gif|*.png|*.png"
         SaveFileDialog1.Title = "保存为"
-        SaveFileDialog1.ShowDialog()
+        ' A cancelled dialog keeps the name of the last save, so only OK goes on.
+        If SaveFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
         Dim s As String
         s = SaveFileDialog1.FileName
         If s = "" Then Exit Sub
@@ -567,6 +571,8 @@ Public Class frmToolbar
 
     Private Sub 删除DToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除DToolStripMenuItem.Click
         FPanel.Controls.Remove(RclickPic)
+        ' The picture stays undisposed, as the surface may still draw it.
+        RclickPic.Dispose()
         RclickPic = Nothing
     End Sub
 
@@ -574,11 +580,11 @@ Public Class frmToolbar
 
        
         OpenFileDialog1.FileName = ""
-        OpenFileDialog1.Filter = "所有支持文件|*.ppt;*.jpg;*.bmp;*.png;*.gif;*.swf;*.mp3;*.rm;wma;*.rmvb;wmv" + _
+        OpenFileDialog1.Filter = "所有支持文件|*.ppt;*.jpg;*.bmp;*.png;*.gif;*.swf;*.mp3;*.rm;*.wma;*.rmvb;*.wmv" + _
                                   "|幻灯片文件 *.ppt|*.ppt" + _
                                   "|图片文件 *.jpg;*.bmp;*.gif;*.png|*.jpg;*.bmp;*.gif;*.png" + _
                                   "|Flash影片 *.swf|*.swf" + _
-                                  "|影音文件 *.mp3;rm;wma;rmvb;wmv|*.mp3;*.rm;wma;*.rmvb;wmv" + _
+                                  "|影音文件 *.mp3;rm;wma;rmvb;wmv|*.mp3;*.rm;*.wma;*.rmvb;*.wmv" + _
                                   "|所有文件 *.*|*.*"
         OpenFileDialog1.Title = "打开文件"
         OpenFileDialog1.ShowDialog()
@@ -608,6 +614,7 @@ Public Class frmToolbar
                     FrmGif.FrmEnter(s)
                 Else : MouseSurface.DrawImage(New Bitmap(sPath))
                 End If
+                OpenedBit.Dispose()
                 MouseSurface.Visible = True
                 MouseSurface.DrawingSurface.Visible = True
             Case "swf" '打开flash

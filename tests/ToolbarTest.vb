@@ -32,7 +32,7 @@ Public MustInherit Class ToolbarTest
 
     Protected Sub New()
         OnUi(Sub()
-                 Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\ralvirel", False)
+                 Registry.CurrentUser.DeleteSubKeyTree("SOFTWARE\ralvirel", False)
                  Toolbar = StartToolbar()
              End Sub)
     End Sub

@@ -15,12 +15,15 @@ Public Class ToolbarTests
             Dim notice As Process = Nothing
             For i As Integer = 1 To 40
                 Threading.Thread.Sleep(500)
-                ' The notice is titled "velleLor 电教王"; Return presses its OK button.
-                notice = Process.Start(New ProcessStartInfo("xdotool", "search --name ""velleLor ."" key Return") With {.UseShellExecute = False})
+                ' The notice is titled "velleLor 电教王".
+                notice = Process.Start(New ProcessStartInfo("xdotool", "search --name ""velleLor .""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
                 notice.WaitForExit()
                 If notice.ExitCode = 0 Then Exit For
             Next
             Assert.Equal(0, notice.ExitCode)
+            ' Return presses its OK button. The notice may be gone before xdotool sends the key's
+            ' release, which xdotool reports as a failure, so its exit code is not read.
+            Process.Start(New ProcessStartInfo("xdotool", "search --limit 1 --name ""velleLor ."" key Return") With {.UseShellExecute = False}).WaitForExit()
             Assert.True(app.WaitForExit(10000))
             Assert.DoesNotContain("Unhandled", errors.Result)
             Assert.Equal(0, app.ExitCode)
@@ -57,12 +60,35 @@ Public Class ToolbarTests
                  Assert.Equal(Color.Red.ToArgb(), Toolbar.MouseSurface.PenColor.ToArgb())
                  Assert.Equal(10, Toolbar.MouseSurface.PenWidth)
                  Assert.Equal(100, Toolbar.MouseSurface.PenTrans)
-                 Assert.Equal("4", Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\ralvirel", "PenTrans", Nothing))
+                 Assert.Equal("4", Registry.GetValue("HKEY_CURRENT_USER\SOFTWARE\ralvirel", "PenTrans", Nothing))
                  Dispose()
                  Toolbar = StartToolbar()
+                 ' The stored background level (10 by default) leaves the pen's own level alone.
+                 Assert.Equal("4", Toolbar.CmbTrans.Text)
+                 Assert.Equal(100, Toolbar.MouseSurface.PenTrans)
                  Assert.Equal("Red", Toolbar.cmbColor.SelectedItem)
                  Assert.Equal(10, Toolbar.cmbLineW.SelectedItem)
                  Assert.Equal(10, Toolbar.MouseSurface.PenWidth)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ThumbnailSaveAsWritesTheFileOnlyWhenTheDialogIsAccepted()
+        OnUi(Sub()
+                 Dim thumb As New PictureBox With {.Image = New Bitmap(20, 20)}
+                 CallPrivate(Toolbar, "PicSHot_MouseUp", thumb, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+                 Dim shot As String = Path.Combine(Path.GetTempPath(), "velleLor-shot-" & Process.GetCurrentProcess().Id & ".png")
+                 Toolbar.SaveFileDialog1.FileName = shot
+                 WhenDialogShows(Sub(dialog) dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick())
+                 Toolbar.保存为SToolStripMenuItem.PerformClick()
+                 Using saved As Image = Image.FromFile(shot)
+                     Assert.Equal(Imaging.ImageFormat.Png, saved.RawFormat)
+                 End Using
+                 File.Delete(shot)
+                 ' Cancelled, the dialog still holds the name of that save.
+                 WhenDialogShows(Sub(dialog) dialog.Close())
+                 Toolbar.保存为SToolStripMenuItem.PerformClick()
+                 Assert.False(File.Exists(shot))
              End Sub)
     End Sub
 
@@ -91,6 +117,10 @@ Public Class ToolbarTests
                  CallPrivate(Toolbar, "NotifyIcon1_MouseClick", Toolbar.NotifyIcon1, trayClick)
                  Assert.True(Toolbar.Visible)
 
+                 ' With the pointer off the toolbar and the moves that showing it queued handled, only
+                 ' the raised move drags it.
+                 Cursor.Position = New Point(Toolbar.Right + 10, Toolbar.Top)
+                 Pump(100)
                  Dim start As Point = Toolbar.Location
                  Raise(Toolbar, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
                  Raise(Toolbar, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 15, 12, 0))
