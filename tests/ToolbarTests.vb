@@ -16,14 +16,14 @@ Public Class ToolbarTests
             For i As Integer = 1 To 40
                 Threading.Thread.Sleep(500)
                 ' The notice is titled "velleLor 电教王".
-                notice = Process.Start(New ProcessStartInfo("xdotool", "search --name ""velleLor .""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                notice = Process.Start(New ProcessStartInfo("xdotool", "search --limit 1 --name ""velleLor .""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
                 notice.WaitForExit()
                 If notice.ExitCode = 0 Then Exit For
             Next
             Assert.Equal(0, notice.ExitCode)
             ' Return presses its OK button. The notice may be gone before xdotool sends the key's
             ' release, which xdotool reports as a failure, so its exit code is not read.
-            Process.Start(New ProcessStartInfo("xdotool", "search --limit 1 --name ""velleLor ."" key Return") With {.UseShellExecute = False}).WaitForExit()
+            Process.Start(New ProcessStartInfo("xdotool", "key --window " & notice.StandardOutput.ReadToEnd().Trim() & " Return") With {.UseShellExecute = False}).WaitForExit()
             Assert.True(app.WaitForExit(10000))
             Assert.DoesNotContain("Unhandled", errors.Result)
             Assert.Equal(0, app.ExitCode)
