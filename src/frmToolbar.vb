@@ -117,7 +117,7 @@ Public Class frmToolbar
         End Select
     End Sub
 
-    Private Sub ButMainMenuHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButMainMenu.Click
+    Private Sub ButMainMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButMainMenu.Click
         ' The menu opens 20 px below the button's top-left corner, just under its 22 px height.
         ButMainMenu.ContextMenuStrip.Show(ButMainMenu, 0, 20)
     End Sub
@@ -386,31 +386,31 @@ Public Class frmToolbar
     ''' <summary>
     ''' These fire only on the form's bare area, not on its child controls.
     ''' </summary>
-    Private Sub Form1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+    Private Sub frmToolbar_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         bMouseDown = True
         pntMousePosition.X = e.X
         pntMousePosition.Y = e.Y
 
     End Sub
 
-    Private Sub Form1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
+    Private Sub frmToolbar_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
         bMouseDown = False
     End Sub
 
-    Private h As Boolean
+    Private bMoving As Boolean
 
-    Private Sub Form1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+    Private Sub frmToolbar_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         ' This flag blocks a nested MouseMove raised while SetDesktopLocation moves the form.
-        If h Then Exit Sub
+        If bMoving Then Exit Sub
         If bMouseDown Then
-            h = True
+            bMoving = True
             ' The press point is in client coordinates, so the grabbed spot stays under the
             ' cursor. A form at (100,50) pressed at (10,10) and moved to (15,12) goes to (105,52).
             Dim newX As Integer = Me.Location.X + e.X - pntMousePosition.X
             Dim newY As Integer = Me.Location.Y + e.Y - pntMousePosition.Y
 
             Me.SetDesktopLocation(newX, newY)
-            h = False
+            bMoving = False
         End If
     End Sub
 
