@@ -42,8 +42,7 @@ Module ModuFunc
 
     End Function
     Public Sub OpenUrl(ByVal sUrl As String)
-        Dim myprocess As New Process()
-        myprocess = Process.Start("IEXPLORE.EXE", sUrl)
+        Process.Start("IEXPLORE.EXE", sUrl)
     End Sub
 
     Public Sub SaveSettings(ByVal skey As String, ByVal sValue As String)
@@ -52,8 +51,7 @@ Module ModuFunc
     Public Function GetSettingsA(ByVal skey As String, ByVal DefVal As String) As String
 
 		' A missing value yields DefVal, but a missing key yields Nothing.
-		Dim obj As Object = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\SOFTWARE\ralvirel", skey, DefVal)
-		GetSettingsA = obj
+		GetSettingsA = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\SOFTWARE\ralvirel", skey, DefVal)
 	End Function
 
 End Module

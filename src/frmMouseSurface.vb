@@ -290,29 +290,23 @@ Public Class frmMouseSurface
         End If
         Select Case CurrentDrawingMode
             Case DrawingMode.Rubber
-                Dim boder As New Rectangle
                 Dim ix, iy, iw, ih As Integer
                 ix = MousePosition.X
                 iy = MousePosition.Y
                 iw = 100
                 ih = 100
-                boder = New Rectangle(ix, iy, iw, ih)
-                With boder
-                    Dim Units As GraphicsUnit
-                    Units = GraphicsUnit.Pixel
-                    Dim dc As Graphics = Graphics.FromImage(imgBack)
-                    Dim HDC1 As IntPtr = dc.GetHdc
-                    Dim sdc As Graphics = DrawingSurface.CreateGraphics
-                    Dim HDC2 As IntPtr = sdc.GetHdc
-                    ' 0x220326 is the GDI DSna raster operation: the surface AND NOT the mouse-down
-                    ' snapshot, for a 100×100 block at the cursor. Where the surface still matches the
-                    ' snapshot it turns black, and later ticks over the same spot leave it black.
-                    BitBlt(HDC2, ix, iy, iw, ih, HDC1, ix, iy, &H220326)
-                    sdc.ReleaseHdc(HDC2)
-                    sdc.Dispose()
-                    dc.ReleaseHdc(HDC1)
-                    dc.Dispose()
-                End With
+                Dim dc As Graphics = Graphics.FromImage(imgBack)
+                Dim HDC1 As IntPtr = dc.GetHdc
+                Dim sdc As Graphics = DrawingSurface.CreateGraphics
+                Dim HDC2 As IntPtr = sdc.GetHdc
+                ' 0x220326 is the GDI DSna raster operation: the surface AND NOT the mouse-down
+                ' snapshot, for a 100×100 block at the cursor. Where the surface still matches the
+                ' snapshot it turns black, and later ticks over the same spot leave it black.
+                BitBlt(HDC2, ix, iy, iw, ih, HDC1, ix, iy, &H220326)
+                sdc.ReleaseHdc(HDC2)
+                sdc.Dispose()
+                dc.ReleaseHdc(HDC1)
+                dc.Dispose()
 
             Case DrawingMode.FreeHand
                 ' If the mouse has not moved, the tick is skipped so no zero-length segment is

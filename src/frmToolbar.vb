@@ -151,8 +151,7 @@ Public Class frmToolbar
                     ' Hiding the toolbar before Ctrl+PrintScreen keeps it out of the clipboard
                     ' image.
                     Me.Hide()
-                    Dim sKey As String = "^{PRTSC}"
-                    SendKeys.SendWait(sKey)
+                    SendKeys.SendWait("^{PRTSC}")
                     dobj = Clipboard.GetDataObject
                 Catch ex As System.Security.SecurityException
                     Dim msgtxt As String = "ChalkTalk does not have permission to access the Clipboard. "
@@ -467,8 +466,7 @@ Public Class frmToolbar
         AddHandler bm.MouseUp, AddressOf PicSHot_MouseUp
         AddHandler bm.MouseDown, AddressOf PicShot_MouseDown
         Me.Hide()
-        Dim sKey As String = "^{PRTSC}"
-        SendKeys.SendWait(sKey)
+        SendKeys.SendWait("^{PRTSC}")
         Me.Show()
         Dim dobj As IDataObject = Clipboard.GetDataObject
 
@@ -532,9 +530,8 @@ Public Class frmToolbar
     End Sub
 
     Private Sub 显示PToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 显示PToolStripMenuItem.Click
-        Dim pb As PictureBox = RclickPic
         MouseSurface.ClearAll()
-        MouseSurface.DrawImage(pb.Image)
+        MouseSurface.DrawImage(RclickPic.Image)
     End Sub
 
     Private Sub 保存为SToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 保存为SToolStripMenuItem.Click
@@ -601,8 +598,7 @@ Public Class frmToolbar
 
         Select Case stype
             Case "ppt" '打开幻灯
-                Dim StPro As New Diagnostics.Process
-                StPro = Diagnostics.Process.Start("POWERPNT.EXE", s)
+                Diagnostics.Process.Start("POWERPNT.EXE", s)
 
             Case "jpeg", "bmp", "png", "jpg" '打开图片
                 MouseSurface.DrawImage(New Bitmap(sPath))
@@ -618,12 +614,10 @@ Public Class frmToolbar
                 MouseSurface.Visible = True
                 MouseSurface.DrawingSurface.Visible = True
             Case "swf" '打开flash
-                Dim spro As New Diagnostics.Process
-                spro = Diagnostics.Process.Start("IEXPLORE.EXE", s)
+                Diagnostics.Process.Start("IEXPLORE.EXE", s)
             Case "mp3", "wav", "rm", "rmvb", "wmv", "wma" '按音视频
-                Dim sPro As New Diagnostics.Process
                 ' The quoted path opens in the program the shell associates with the file type.
-                sPro = Diagnostics.Process.Start(s)
+                Diagnostics.Process.Start(s)
             Case Else
         End Select
 
