@@ -7,7 +7,7 @@ Public Class FlashCursor
     Dim xx, yy, hh As Integer
     Dim oldImg, CurImg As Bitmap
     Dim Tmr As System.Timers.Timer
-    Dim f As Boolean = False
+    Dim bWhite As Boolean = False
 
     Dim sysTimer As New System.Timers.Timer()
     Sub New(ByVal g As Graphics, ByVal oImg As Bitmap, ByVal x As Integer, ByVal y As Integer)
@@ -31,10 +31,10 @@ Public Class FlashCursor
     Private Sub sysTimer_Tick(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs)
         SyncLock mg
             If sysTimer Is Nothing Then Exit Sub
-            If f Then
-                DrawFc(Pens.Black) : f = False
+            If bWhite Then
+                DrawFc(Pens.Black) : bWhite = False
             Else
-                DrawFc(Pens.White) : f = True
+                DrawFc(Pens.White) : bWhite = True
             End If
         End SyncLock
     End Sub

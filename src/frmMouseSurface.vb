@@ -257,7 +257,7 @@ Public Class frmMouseSurface
                 drawObject.PenTrans = PenTrans
                 drawObject.bolfill = mbolFill
                 drawObject.Rectangle = r
-                mfrmDrawingSurface.AddDrawingObject(DirectCast(drawObject, DrawingBase))
+                mfrmDrawingSurface.AddDrawingObject(drawObject)
                 mbDrawingInProgress = False
 
             Case DrawingMode.Line
@@ -439,10 +439,10 @@ Public Class frmMouseSurface
     End Sub
 
     Private Sub txtA_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtA.KeyPress
-        ' Backspace is turned into Chr(0) so the text box never shrinks. Characters already drawn
+        ' Backspace is turned into NullChar so the text box never shrinks. Characters already drawn
         ' on the surface cannot be taken back, so the box must only grow.
-        If e.KeyChar = Chr(8) Then
-            e.KeyChar = Chr(0)
+        If e.KeyChar = ControlChars.Back Then
+            e.KeyChar = ControlChars.NullChar
         End If
     End Sub
 

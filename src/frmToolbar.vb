@@ -250,7 +250,7 @@ Public Class frmToolbar
         ' The background level belongs to the options dialog's list, not to the pen list above.
         ' A value that matches one of its items is selected there, which sets the opacity and
         ' saves "BackTrans" again.
-        frmOption.CmbTrans.Text = CStr(CInt(sngPerc))
+        frmOption.CmbTrans.Text = CInt(sngPerc)
 
         If sngPerc < 4 Then sngPerc = 10
         ' Opacity is measured in tenths: 7 gives 0.7 and 10 gives 1.0. A stored level below 4 keeps
