@@ -463,7 +463,7 @@ Public Class frmToolbar
         bm.Cursor = System.Windows.Forms.Cursors.Hand
         bm.ContextMenuStrip = Cms_Pic
         AddHandler bm.Click, AddressOf PicShot_Click
-        AddHandler bm.MouseUp, AddressOf PicSHot_MouseUp
+        AddHandler bm.MouseUp, AddressOf PicShot_MouseUp
         AddHandler bm.MouseDown, AddressOf PicShot_MouseDown
         Me.Hide()
         SendKeys.SendWait("^{PRTSC}")
@@ -501,7 +501,7 @@ Public Class frmToolbar
         Me.TopMost = True
     End Sub
 
-    Private Sub PicSHot_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub PicShot_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         If e.Button = Windows.Forms.MouseButtons.Right Then
             ' The Cms_Pic menu items act on the thumbnail recorded here.
             RclickPic = CType(sender, PictureBox)

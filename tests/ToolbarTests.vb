@@ -76,7 +76,7 @@ Public Class ToolbarTests
     Public Sub ThumbnailSaveAsWritesTheFileOnlyWhenTheDialogIsAccepted()
         OnUi(Sub()
                  Dim thumb As New PictureBox With {.Image = New Bitmap(20, 20)}
-                 CallPrivate(Toolbar, "PicSHot_MouseUp", thumb, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+                 CallPrivate(Toolbar, "PicShot_MouseUp", thumb, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
                  Dim shot As String = Path.Combine(Path.GetTempPath(), "velleLor-shot-" & Process.GetCurrentProcess().Id & ".png")
                  Toolbar.SaveFileDialog1.FileName = shot
                  WhenDialogShows(Sub(dialog) dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick())
